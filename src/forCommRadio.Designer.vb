@@ -1,0 +1,77 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class forCommRadio
+    Inherits dllEvrerel_cj2.for_Mod1
+
+    'Form 重写 Dispose，以清理组件列表。
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Windows 窗体设计器所必需的
+    Private components As System.ComponentModel.IContainer
+
+    '注意: 以下过程是 Windows 窗体设计器所必需的
+    '可以使用 Windows 窗体设计器修改它。
+    '不要使用代码编辑器修改它。
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.CjLabel1 = New dllEvrerel_cj.cjLabel
+        Me.Panel1 = New System.Windows.Forms.Panel
+        Me.SpliForm.Panel1.SuspendLayout()
+        Me.SpliForm.Panel2.SuspendLayout()
+        Me.SpliForm.SuspendLayout()
+        Me.SpliBottom.Panel2.SuspendLayout()
+        Me.SpliBottom.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'SpliForm
+        '
+        Me.SpliForm.Panel1.Controls.Add(Me.CjLabel1)
+        Me.SpliForm.Panel1.Controls.Add(Me.Panel1)
+        Me.SpliForm.Size = New System.Drawing.Size(316, 185)
+        Me.SpliForm.SplitterDistance = 135
+        '
+        'CjLabel1
+        '
+        Me.CjLabel1.AutoSize = True
+        Me.CjLabel1.BackColor = System.Drawing.Color.Transparent
+        Me.CjLabel1.ForeColor = System.Drawing.Color.DarkRed
+        Me.CjLabel1.Location = New System.Drawing.Point(11, 11)
+        Me.CjLabel1.Name = "CjLabel1"
+        Me.CjLabel1.Size = New System.Drawing.Size(53, 12)
+        Me.CjLabel1.TabIndex = 9
+        Me.CjLabel1.Text = "CjLabel1"
+        '
+        'Panel1
+        '
+        Me.Panel1.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.Panel1.Location = New System.Drawing.Point(11, 29)
+        Me.Panel1.Name = "Panel1"
+        Me.Panel1.Size = New System.Drawing.Size(293, 56)
+        Me.Panel1.TabIndex = 8
+        '
+        'forCommRadio
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
+        Me.ClientSize = New System.Drawing.Size(316, 185)
+        Me.HelpButton = False
+        Me.HelpProvider1.SetHelpNavigator(Me, System.Windows.Forms.HelpNavigator.TopicId)
+        Me.Name = "forCommRadio"
+        Me.HelpProvider1.SetShowHelp(Me, True)
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.SpliForm.Panel1.ResumeLayout(False)
+        Me.SpliForm.Panel1.PerformLayout()
+        Me.SpliForm.Panel2.ResumeLayout(False)
+        Me.SpliForm.ResumeLayout(False)
+        Me.SpliBottom.Panel2.ResumeLayout(False)
+        Me.SpliBottom.ResumeLayout(False)
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents CjLabel1 As dllEvrerel_cj.cjLabel
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+End Class
