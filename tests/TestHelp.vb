@@ -1,8 +1,10 @@
+Imports System.Reflection
+
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' What the tests share: a fresh data folder as the host sets it, and an answer for the message
-''' boxes that the code under test shows.
+''' What the tests share: a fresh data folder as the host sets it, a host form, and ways to work the
+''' controls and the modal windows as a user would.
 ''' </summary>
 Public Module TestHelp
 
@@ -17,41 +19,121 @@ Public Module TestHelp
     End Function
 
     ''' <summary>
-    ''' Answers the next message boxes with the given button, and collects their texts.
+    ''' A form that hosts a control, shown modeless, with the focus on a box of the host's own.
     ''' </summary>
-    Public Function AnswerMessages(ByVal enAnswer As DialogResult) As List(Of String)
-        Dim aText As New List(Of String)
+    Public Function HostForm(ByVal oCtrl As Control) As Form
+        Dim oForm As New Form With {.Width = 800, .Height = 600}
+        Dim oHostBox As New TextBox With {.Top = 560}
+        oForm.Controls.Add(oHostBox)
+        oForm.Controls.Add(oCtrl)
+        oForm.Show()
+        oHostBox.Focus()
+        Application.DoEvents()
+        Return oForm
+    End Function
+
+    ''' <summary>
+    ''' The child control of that name, at any depth.
+    ''' </summary>
+    Public Function Ctl(Of T As Control)(ByVal oParent As Control, ByVal cName As String) As T
+        Return CType(oParent.Controls.Find(cName, True)(0), T)
+    End Function
+
+    ''' <summary>
+    ''' Raises a control's event as user input does, through its protected On... method.
+    ''' </summary>
+    Public Sub Raise(ByVal oTarget As Object, ByVal cMethod As String, ByVal oArgs As EventArgs)
+        oTarget.GetType.GetMethod(cMethod, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public, _
+            Nothing, {oArgs.GetType}, Nothing).Invoke(oTarget, {oArgs})
+    End Sub
+
+    Private ReadOnly zo_Timers As New List(Of Timer)
+
+    ''' <summary>
+    ''' Stops every watcher that WhenShown and AnswerMessages started.
+    ''' </summary>
+    Public Sub StopWatching()
+        For Each oTimer As Timer In zo_Timers
+            oTimer.Dispose()
+        Next
+        zo_Timers.Clear()
+    End Sub
+
+    Private Sub Watch(ByVal oTick As Action)
         Dim oTimer As New Timer With {.Interval = 50}
-        AddHandler oTimer.Tick, Sub()
-                                    For Each oForm As Form In Application.OpenForms
-                                        If oForm.GetType.Name.Contains("MessageBox") Then
-                                            aText.Add(FormText(oForm))
-                                            oForm.DialogResult = enAnswer
-                                            oForm.Close()
-                                            Exit For
-                                        End If
-                                    Next
-                                End Sub
+        AddHandler oTimer.Tick, Sub() oTick()
+        zo_Timers.Add(oTimer)
         oTimer.Start()
+    End Sub
+
+    ''' <summary>
+    ''' Works each window of type T that opens from now on (a modal one included) with oAction,
+    ''' and collects the texts of the windows it saw.
+    ''' </summary>
+    Public Function WhenShown(Of T As Form)(ByVal oAction As Action(Of T)) As List(Of String)
+        Dim aText As New List(Of String)
+        Dim oSeen As New List(Of Form)
+        Watch(Sub()
+                  For Each oForm As Form In Application.OpenForms
+                      If TypeOf oForm Is T AndAlso Not oSeen.Contains(oForm) AndAlso (InModalLoop(oForm) OrElse Not oForm.Modal) Then
+                          oSeen.Add(oForm)
+                          aText.Add(AllText(oForm))
+                          oAction(CType(oForm, T))
+                          Exit For
+                      End If
+                  Next
+              End Sub)
         Return aText
     End Function
 
-    Private Function FormText(ByVal oCtrl As Control) As String
+    ''' <summary>
+    ''' Answers each message box from now on with enAnswer, and collects their texts.
+    ''' </summary>
+    Public Function AnswerMessages(ByVal enAnswer As DialogResult) As List(Of String)
+        Dim aText As New List(Of String)
+        Watch(Sub()
+                  For Each oForm As Form In Application.OpenForms
+                      If oForm.GetType.Name.Contains("MessageBox") AndAlso InModalLoop(oForm) Then
+                          aText.Add(AllText(oForm))
+                          oForm.DialogResult = enAnswer
+                          Exit For
+                      End If
+                  Next
+              End Sub)
+        Return aText
+    End Function
+
+    ''' <summary>
+    ''' A shown window whose modal loop runs: every other window is disabled by then.
+    ''' </summary>
+    Private Function InModalLoop(ByVal oForm As Form) As Boolean
+        If Not (oForm.Visible AndAlso oForm.IsHandleCreated) Then Return False
+        For Each oOther As Form In Application.OpenForms
+            If oOther IsNot oForm AndAlso oOther.Visible AndAlso oOther.Enabled AndAlso oOther.OwnedForms.Length = 0 Then Return False
+        Next
+        Return True
+    End Function
+
+    Private Function AllText(ByVal oCtrl As Control) As String
         Dim cText As String = oCtrl.Text
         For Each oChild As Control In oCtrl.Controls
-            cText &= vbLf & FormText(oChild)
+            cText &= vbLf & AllText(oChild)
         Next
         Return cText
     End Function
 
     ''' <summary>
-    ''' A form that hosts a control, shown modeless.
+    ''' Field definitions as the host's field view holds them.
     ''' </summary>
-    Public Function HostForm(ByVal oCtrl As Control) As Form
-        Dim oForm As New Form With {.Width = 700, .Height = 500}
-        oForm.Controls.Add(oCtrl)
-        oForm.Show()
-        Application.DoEvents()
-        Return oForm
+    Public Function FieldView() As DataView
+        Dim oTable As New DataTable("WJ1B")
+        oTable.Columns.Add("sx_mc", GetType(String))
+        oTable.Columns.Add("sx_zd", GetType(String))
+        oTable.Columns.Add("sx_cd", GetType(Integer))
+        oTable.Columns.Add("sx_bz", GetType(String))
+        oTable.Rows.Add("标题", "WJ1_C01", 20, "甲" & vbCrLf & "乙")
+        oTable.Rows.Add("金额", "WJ1_I01", 2, "")
+        oTable.Rows.Add("日期", "WJ1_T01", 0, "")
+        Return oTable.DefaultView
     End Function
 End Module
