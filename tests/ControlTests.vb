@@ -138,4 +138,185 @@ Public Class ControlTests
         oTex.z_IsEnable(False)
         Assert.True(oTex.CjTextBox1.ReadOnly)
     End Sub
+    <Fact>
+    Public Sub FileAndFolderBrowsersFillTheirBoxFromTheDialog()
+        Dim oFolder As New cjFolderBrowser
+        Dim oFile As New cjFileBrowser
+        Dim oForm As Form = Host(oFolder)
+        oForm.Controls.Add(oFile)
+        oFile.Top = 100
+        Dim oBox As TextBox = Ctl(Of TextBox)(oFolder, "texDirectory")
+        oBox.Text = zc_Dir
+        Dim aSeen As List(Of String) = WhenShown(Of Form)(Sub(oDialog) If oDialog IsNot oForm Then oDialog.DialogResult = DialogResult.OK)
+        oFolder.butBrower.PerformClick()
+        Assert.Equal(zc_Dir, oBox.Text)
+        Assert.Equal(oFolder.Width, oBox.Width + oFolder.butBrower.Width + 6)
+    End Sub
+
+    <Fact>
+    Public Sub FjTextViewShowsTextPictureAndWordPreviewAndPassesButtons()
+        Dim cTxt As String = Path.Combine(zc_Dir, "a.txt")
+        Dim cPng As String = Path.Combine(zc_Dir, "b.png")
+        Dim cDoc As String = Path.Combine(zc_Dir, "c.doc")
+        File.WriteAllText(cTxt, "附件正文")
+        Using oBmp As New Bitmap(40, 30)
+            oBmp.Save(cPng, Imaging.ImageFormat.Png)
+        End Using
+        File.WriteAllText(cDoc, "文档内容")
+        Dim aFlag As New List(Of String)
+        Dim oView As New cjFjTextView
+        oView.zo_Deleg1 = Function(cFjName As String, nFlag As Integer) As String
+                              aFlag.Add(nFlag & ":" & Path.GetFileName(cFjName))
+                              If nFlag = 6 Then Return New claExtractTex().ExtractTex(cFjName)
+                              If nFlag = 5 AndAlso cFjName.EndsWith(".doc") Then
+                                  Dim cRtf As String = cFjName & ".rtf"
+                                  Assert.Equal("", New claExtractTex().z_WordToRtf(cFjName, cRtf))
+                                  Return cRtf
+                              End If
+                              Return cFjName
+                          End Function
+        Host(oView)
+        oView.z_Load()
+        Assert.Equal(3, oView.z_init(cTxt & vbCrLf & cPng & vbCrLf & cDoc, Nothing, Enums.XxkPurpose.一般资料))
+        Dim oText As RichTextBox = Ctl(Of RichTextBox)(oView, "RichTextBox1")
+        Dim oPict As PictureBox = Ctl(Of PictureBox)(oView, "PictureBox1")
+        Assert.Equal("附件正文", oText.Text.Trim)
+
+        Dim oNex As Button = Ctl(Of Button)(oView, "butNex")
+        oNex.PerformClick()
+        Assert.True(oPict.Visible)
+        Assert.NotNull(oPict.Image)
+        oNex.PerformClick()
+        Assert.False(oNex.Enabled)
+        Assert.Equal("文档内容", oText.Text.Trim)
+        Raise(Ctl(Of RadioButton)(oView, "radYl_txt"), "OnClick", EventArgs.Empty)
+        Assert.Equal("文档内容", oText.Text.Trim)
+
+        oView.butMax.PerformClick()
+        oView.butMax.PerformClick()
+        oView.butFjMana.PerformClick()
+        Assert.Equal({"6:a.txt", "5:b.png", "5:c.doc", "6:c.doc", "1:", "0:", "7:"}, aFlag)
+        Assert.NotNull(oView.butMax.Image)
+        claExtractTex.ReleaseApp()
+    End Sub
+
+    <Fact>
+    Public Sub NumerButSumsTheSiblingFieldsMarkedAutomatic()
+        Dim oPanel As New Panel With {.Width = 700, .Height = 300}
+        Host(oPanel)
+        Dim nTop As Integer = 0
+        For Each cName As String In {"WJ1_I01", "WJ1_I02", "WJ1_I04"}
+            Dim oField As New cjCombNumer_sz With {.Name = cName, .Top = nTop}
+            oPanel.Controls.Add(oField)
+            oField.z_Load(0, cName, (nTop \ 30 + 2).ToString, Nothing)
+            nTop += 30
+        Next
+        Dim oSum As New cjNumerBut With {.Name = "WJ1_I03", .Top = nTop}
+        oPanel.Controls.Add(oSum)
+        oSum.z_Load(0, "合计", "0")
+        Assert.False(oSum.z_ButtVisi)
+
+        modGlobal.shaAutoValueSx("WJ1_I01") = enuAutoValueSx.自动计算
+        modGlobal.shaAutoValueSx("WJ1_I02") = enuAutoValueSx.自动计算
+        Assert.True(oSum.z_ButtVisi)
+        Dim aMess As List(Of String) = AnswerMessages(DialogResult.Yes)
+        oSum.CjButton1.PerformClick()
+        Assert.Single(aMess)
+        Assert.Equal("5", oSum.z_GetValue)
+    End Sub
+
+    <Fact>
+    Public Sub PageOperOffersThePagesAndCallsTheHostWithTheChosenOne()
+        Dim aPage As New List(Of String)
+        Dim oPage As New cjPageOper
+        oPage.zo_Deleg1 = Sub(nPageNu As Integer, nPageRecCount As Integer) aPage.Add(nPageNu & "/" & nPageRecCount)
+        Dim oForm As Form = Host(oPage)
+        oPage.z_Load(45, 20, oForm)
+        Dim oSele As ComboBox = Ctl(Of ComboBox)(oPage, "comPageSele")
+        Assert.Equal({1, 2, 3}, oSele.Items.Cast(Of Integer))
+        Dim oPre As Button = Ctl(Of Button)(oPage, "butPre")
+        Dim oNex As Button = Ctl(Of Button)(oPage, "butNex")
+        Assert.False(oPre.Enabled)
+        oNex.PerformClick()
+        oNex.PerformClick()
+        Assert.False(oNex.Enabled)
+        oPre.PerformClick()
+        Assert.Equal({"2/20", "3/20", "2/20"}, aPage)
+        oPage.z_Load(40, 20, oForm)
+        Assert.Equal(2, oSele.Items.Count)
+    End Sub
+
+    <Fact>
+    Public Sub SConditionLoadsEachKindOfConditionAndWritesItBack()
+        Dim oCondi As New DataTable
+        oCondi.Columns.Add("jszd", GetType(String))
+        oCondi.Columns.Add("jsgx", GetType(Integer))
+        oCondi.Columns.Add("jsnr1", GetType(String))
+        oCondi.Columns.Add("jsnr2", GetType(String))
+        oCondi.Rows.Add("", 11, "全文", "False")
+        oCondi.Rows.Add("WJDJ", 6, "内部", "机密")
+        oCondi.Rows.Add("WJ1_I01", 6, "3", "8")
+        oCondi.Rows.Add("WJ1_T01", 5, "2024-01-02", "2024-03-04")
+        oCondi.Rows.Add("WJ1_C01", 0, "乙", "True")
+        Dim oSearch As New cjSCondition
+        Host(oSearch)
+        oSearch.z_New(0)
+        For Each oRowV As DataRowView In oCondi.DefaultView
+            Dim aBefore() As Object = oRowV.Row.ItemArray
+            oSearch.z_LoadVal(oRowV, Nothing, 1, "002", "")
+            oSearch.z_FrashWjSx(FieldView, "002", 4, 1, 1, "")
+            oRowV.Row.ItemArray = {Nothing, -1, Nothing, Nothing}
+            oSearch.z_FrashSCondiRow(oRowV)
+            Assert.Equal(aBefore, oRowV.Row.ItemArray)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub TreeItemsEditReadsIndentedTextAddsDeletesAndTicks()
+        Dim cTree As String = "A" & vbCrLf & "  B" & vbCrLf & "    C" & vbCrLf & "D"
+        Dim oTree As New cjTreeItemsEdit
+        Host(oTree)
+        oTree.z_New("", 0)
+        oTree.z_InitTree(cTree)
+        Assert.Equal(cTree, oTree.z_GetTreeItems)
+
+        Dim oView As TreeView = Ctl(Of TreeView)(oTree, "TreeView1")
+        oView.SelectedNode = oView.Nodes(0).Nodes(0)
+        Ctl(Of Button)(oTree, "butAdd_2").PerformClick()
+        Assert.Equal("B", oView.SelectedNode.Parent.Text)
+        Assert.Equal("Fl010102", oView.SelectedNode.Name)
+        oView.SelectedNode = oView.Nodes(1)
+        AnswerMessages(DialogResult.Yes)
+        Ctl(Of Button)(oTree, "butDelete").PerformClick()
+        Assert.Equal("A" & vbCrLf & "  B" & vbCrLf & "    C" & vbCrLf & "    新增节点", oTree.z_GetTreeItems)
+
+        modMsgBox.zo_TsbhTable = TipTable()
+        WhenShown(Of forMsgBox)(Sub(oTip) oTip.Close())
+        WhenShown(Of forTxtEdit)(Sub(oTxt)
+                                     oTxt.TexStrEdit.Text = "X" & vbCrLf & "  Y" & vbCrLf
+                                     oTxt.z_close(1)
+                                 End Sub)
+        Ctl(Of Button)(oTree, "butTxtEdit").PerformClick()
+        Assert.Equal("X" & vbCrLf & "  Y", oTree.z_GetTreeItems)
+
+        Dim oTick As New cjTreeItemsEdit
+        Host(oTick)
+        oTick.z_New("", 1)
+        oTick.z_InitTree(cTree)
+        Dim oTickView As TreeView = Ctl(Of TreeView)(oTick, "TreeView1")
+        oTickView.Nodes(0).Nodes(0).Checked = True
+        oTickView.Nodes(1).Checked = True
+        Assert.Equal("B; D", oTick.z_GetChecked_jh)
+    End Sub
+
+    <Fact>
+    Public Sub WjdjOffersTheAllowedGrades()
+        Dim oWjdj As New cjWjdj
+        Host(oWjdj)
+        oWjdj.z_Load(1, 1)
+        Assert.Equal({"公开", "内部"}, oWjdj.CjComboBox1.Items.Cast(Of String))
+        Assert.True(oWjdj.Visible)
+        oWjdj.z_Load(0, 1)
+        Assert.False(oWjdj.Visible)
+    End Sub
 End Class

@@ -136,4 +136,14 @@ Public Module TestHelp
         oTable.Rows.Add("日期", "WJ1_T01", 0, "")
         Return oTable.DefaultView
     End Function
+
+    ''' <summary>
+    ''' The host's table of tips switched off ("don't show again").
+    ''' </summary>
+    Public Function TipTable() As DataTable
+        Dim oTable As New DataTable("WJTSXX")
+        oTable.Columns.Add("TSBH", GetType(Integer))
+        oTable.Columns.Add("TSCHK2", GetType(Boolean))
+        Return oTable
+    End Function
 End Module

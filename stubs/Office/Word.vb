@@ -90,14 +90,14 @@ Public Class WordDocument
     ''' <summary>Writes the document back to its file, in the format it was opened in.</summary>
     Public Sub Save()
         If zl_ReadOnly Then Throw New COMException("This document is read-only.")
-        File.WriteAllText(zc_File, If(zl_Rtf, zo_Box.Rtf, zo_Box.Text))
+        File.WriteAllText(zc_File, If(zl_Rtf, z_Rtf(0, zo_Box.TextLength), zo_Box.Text))
     End Sub
 
     ''' <summary>FileFormat 6 RTF, 10 filtered HTML, any other plain text. The document then is the new file.</summary>
     Public Sub SaveAs(ByVal FileName As String, Optional ByVal FileFormat As Object = 0)
         Select Case CInt(FileFormat)
             Case 6
-                File.WriteAllText(FileName, zo_Box.Rtf)
+                File.WriteAllText(FileName, z_Rtf(0, zo_Box.TextLength))
             Case 10
                 File.WriteAllText(FileName, z_Html(), System.Text.Encoding.UTF8)
             Case Else
@@ -122,6 +122,31 @@ Public Class WordDocument
             nStart += cLine.Length + 1
         Next
         Return oHtml.Append("</body></html>").ToString
+    End Function
+
+    ''' <summary>RTF of a range: Unicode escapes, paragraphs and bold runs.</summary>
+    Friend Function z_Rtf(ByVal nStart As Integer, ByVal nLen As Integer) As String
+        Dim oRtf As New System.Text.StringBuilder("{\rtf1\ansi\deff0{\fonttbl{\f0 SimSun;}}\uc1\f0 ")
+        Dim lBold As Boolean = False
+        For nLop As Integer = nStart To nStart + nLen - 1
+            Dim c As Char = zo_Box.Text(nLop)
+            If c = vbLf Then
+                oRtf.Append("\par ")
+                Continue For
+            End If
+            If z_IsBold(nLop, 1) <> lBold Then
+                lBold = Not lBold
+                oRtf.Append(If(lBold, "\b ", "\b0 "))
+            End If
+            If c = "\"c OrElse c = "{"c OrElse c = "}"c Then
+                oRtf.Append("\" & c)
+            ElseIf AscW(c) > 127 Then
+                oRtf.Append("\u" & If(AscW(c) > 32767, AscW(c) - 65536, AscW(c)) & "?")
+            ElseIf c <> vbCr Then
+                oRtf.Append(c)
+            End If
+        Next
+        Return oRtf.Append("}").ToString
     End Function
 
     ''' <summary>-1 all bold, 0 none, 9999999 mixed (Word's "undefined").</summary>
@@ -210,10 +235,9 @@ Public Class WordSelection
     ''' <summary>Puts the selected text, as text and as RTF, on the clipboard.</summary>
     Public Sub Copy()
         If zn_End <= zn_Start Then Throw New COMException("The selection is empty.")
-        zo_Doc.zo_Box.Select(zn_Start, zn_End - zn_Start)
         Dim oData As New DataObject
         oData.SetData(DataFormats.UnicodeText, Text)
-        oData.SetData(DataFormats.Rtf, zo_Doc.zo_Box.SelectedRtf)
+        oData.SetData(DataFormats.Rtf, zo_Doc.z_Rtf(zn_Start, zn_End - zn_Start))
         Clipboard.SetDataObject(oData, True)
     End Sub
 End Class
