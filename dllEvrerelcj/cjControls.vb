@@ -45,7 +45,7 @@ Public Class cjEditBox
         zo_CMStrip.Items.Add(New ToolStripSeparator)
         zo_CMStrip.Items.Add("剪切(&T)", Nothing, Sub() Me.Cut())
         zo_CMStrip.Items.Add("复制(&C)", Nothing, Sub() Me.Copy())
-        zo_CMStrip.Items.Add("粘贴(&P)", Nothing, Sub() Me.Paste(DataFormats.GetFormat(DataFormats.Text)))
+        zo_CMStrip.Items.Add("粘贴(&P)", Nothing, Sub() Me.Paste(DataFormats.GetFormat(DataFormats.UnicodeText)))
         zo_CMStrip.Items.Add("删除(&D)", Nothing, Sub() Me.SelectedText = "")
         zo_CMStrip.Items.Add(New ToolStripSeparator)
         zo_CMStrip.Items.Add("全选(&A)", Nothing, Sub() Me.SelectAll())

@@ -141,16 +141,20 @@ Public Class ControlTests
     <Fact>
     Public Sub FileAndFolderBrowsersFillTheirBoxFromTheDialog()
         Dim oFolder As New cjFolderBrowser
-        Dim oFile As New cjFileBrowser
+        Dim oFile As New cjFileBrowser With {.Top = 100}
         Dim oForm As Form = Host(oFolder)
         oForm.Controls.Add(oFile)
-        oFile.Top = 100
         Dim oBox As TextBox = Ctl(Of TextBox)(oFolder, "texDirectory")
         oBox.Text = zc_Dir
-        Dim aSeen As List(Of String) = WhenShown(Of Form)(Sub(oDialog) If oDialog IsNot oForm Then oDialog.DialogResult = DialogResult.OK)
+        WhenShown(Of Form)(Sub(oDialog) If oDialog.Controls.OfType(Of Button).Any(Function(o) o.Text = "Make New Folder") Then oDialog.Controls.OfType(Of Button).First(Function(o) o.Text = "OK").PerformClick())
         oFolder.butBrower.PerformClick()
         Assert.Equal(zc_Dir, oBox.Text)
         Assert.Equal(oFolder.Width, oBox.Width + oFolder.butBrower.Width + 6)
+
+        Dim cFile As String = Path.Combine(zc_Dir, "new.txt")
+        ChooseFile(cFile)
+        Ctl(Of Button)(oFile, "butBrower").PerformClick()
+        Assert.Equal(cFile, oFile.texFile.Text)
     End Sub
 
     <Fact>

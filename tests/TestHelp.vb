@@ -146,4 +146,18 @@ Public Module TestHelp
         oTable.Columns.Add("TSCHK2", GetType(Boolean))
         Return oTable
     End Function
+
+    ''' <summary>
+    ''' Answers the next open or save file dialog with that file, as a user types it and clicks Open or Save.
+    ''' </summary>
+    Public Sub ChooseFile(ByVal cFile As String)
+        Dim lDone As Boolean = False
+        WhenShown(Of Form)(Sub(oDialog)
+                               If lDone OrElse Not oDialog.GetType.Name = "DialogForm" Then Return
+                               lDone = True
+                               Dim oLabel As Label = oDialog.Controls.OfType(Of Label).First(Function(o) o.Text = "File name:")
+                               oDialog.Controls.OfType(Of ComboBox).OrderBy(Function(o) Math.Abs(o.Top - oLabel.Top)).First.Text = cFile
+                               oDialog.Controls.OfType(Of Button).First(Function(o) o.Text = "Open" OrElse o.Text = "Save").PerformClick()
+                           End Sub)
+    End Sub
 End Module

@@ -128,8 +128,9 @@ Public Class WordDocument
     Friend Function z_Rtf(ByVal nStart As Integer, ByVal nLen As Integer) As String
         Dim oRtf As New System.Text.StringBuilder("{\rtf1\ansi\deff0{\fonttbl{\f0 SimSun;}}\uc1\f0 ")
         Dim lBold As Boolean = False
+        Dim cText As String = zo_Box.Text
         For nLop As Integer = nStart To nStart + nLen - 1
-            Dim c As Char = zo_Box.Text(nLop)
+            Dim c As Char = cText(nLop)
             If c = vbLf Then
                 oRtf.Append("\par ")
                 Continue For
