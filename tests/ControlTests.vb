@@ -201,7 +201,7 @@ Public Class ControlTests
         oView.butFjMana.PerformClick()
         Assert.Equal({"6:a.txt", "5:b.png", "5:c.doc", "6:c.doc", "1:", "0:", "7:"}, aFlag)
         Assert.NotNull(oView.butMax.Image)
-        claExtractTex.ReleaseApp()
+        claExtractTex.ReleaseApp(Nothing, Enums.FileType.tpWord)
     End Sub
 
     <Fact>

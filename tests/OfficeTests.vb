@@ -7,7 +7,11 @@ Public Class OfficeTests
     Private ReadOnly zc_Dir As String = NewDataFolder()
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        claExtractTex.ReleaseApp()
+        ' Each Office type on its own: ReleaseApp() also empties the hidden WebBrowser, which has no
+        ' engine under Mono once an .htm has been read.
+        For Each enType As Enums.FileType In {Enums.FileType.tpWord, Enums.FileType.tpExcel, Enums.FileType.tpPpt}
+            claExtractTex.ReleaseApp(Nothing, enType)
+        Next
         modGloba2.shaInsideVersion = Enums.InsideVersion.非内部版本
     End Sub
 
