@@ -112,7 +112,7 @@ Public Class WordDocument
         Dim oHtml As New System.Text.StringBuilder("<html><head><meta charset=""utf-8""><title></title></head><body>" & vbCrLf)
         Dim nStart As Integer = 0
         For Each cLine As String In zo_Box.Text.Split(CChar(vbLf))
-            Dim cText As String = System.Net.WebUtility.HtmlEncode(cLine.TrimEnd(CChar(vbCr)))
+            Dim cText As String = cLine.TrimEnd(CChar(vbCr)).Replace("&", "&amp;").Replace("<", "&lt;").Replace(">", "&gt;")
             If cText = "" Then
                 cText = "&nbsp;"
             ElseIf z_IsBold(nStart, 1) Then
