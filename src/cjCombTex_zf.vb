@@ -108,7 +108,7 @@ Public Class cjCombTex_zf
         If cNewText.Length > Me.CjTextBox1.MaxLength Then
             MessageBox.Show(cNewText & vbNewLine & vbNewLine & _
                             "当前字符数已超出本输入栏许可的最大长度，超出的部分将被截断！", "提示", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-            Me.CjTextBox1.Text = cNewText.Substring(0, Me.CjTextBox1.MaxLength - 1)
+            Me.CjTextBox1.Text = cNewText.Substring(0, Me.CjTextBox1.MaxLength)
             Exit Sub
         End If
     End Sub

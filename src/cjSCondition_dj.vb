@@ -72,7 +72,7 @@ Public Class cjSCondition_dj
         If nJsgx < 0 OrElse nJsgx > CjComboBox1.Items.Count - 1 Then nJsgx = 0
         CjComboBox1.SelectedIndex = nJsgx
     End Sub
-    Private Sub CjComboBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CjComboBox1.TextChanged
+    Private Sub CjComboBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CjComboBox1.TextChanged, CjComboBox1.SelectedIndexChanged
         z_display()
     End Sub
     Public Sub z_display()

@@ -26,7 +26,7 @@ Public Class cjSCondition_i
         CjCombNumeric1.z_New2(nSxcd, aArri)
         CjCombNumeric2.z_New2(nSxcd, aArri)
     End Sub
-    Private Sub CjComboBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CjComboBox1.TextChanged
+    Private Sub CjComboBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CjComboBox1.TextChanged, CjComboBox1.SelectedIndexChanged
         z_display()
     End Sub
     Public Sub z_display()

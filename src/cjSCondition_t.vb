@@ -23,7 +23,7 @@ Public Class cjSCondition_t
     End Sub
 
 
-    Private Sub CjComboBox1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CjComboBox1.TextChanged
+    Private Sub CjComboBox1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CjComboBox1.TextChanged, CjComboBox1.SelectedIndexChanged
         z_display()
     End Sub
     Sub z_display()

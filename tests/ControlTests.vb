@@ -137,6 +137,13 @@ Public Class ControlTests
         Assert.Equal("B; C", oTex.z_GetValue)
         oTex.z_IsEnable(False)
         Assert.True(oTex.CjTextBox1.ReadOnly)
+
+        ' A value longer than the field is cut to the field's length, with a warning.
+        oTex.z_Load2(5, Nothing)
+        Dim aMess As List(Of String) = AnswerMessages(DialogResult.OK)
+        oTex.z_Value("abcdefg")
+        Assert.Single(aMess)
+        Assert.Equal("abcde", oTex.z_GetValue)
     End Sub
     <Fact>
     Public Sub FileAndFolderBrowsersFillTheirBoxFromTheDialog()
@@ -273,6 +280,31 @@ Public Class ControlTests
             oSearch.z_FrashSCondiRow(oRowV)
             Assert.Equal(aBefore, oRowV.Row.ItemArray)
         Next
+    End Sub
+
+    <Fact>
+    Public Sub ConditionPanelsFillTheirListsAndWidenForTheRangeEntry()
+        Dim oNum As New cjSCondition_i
+        Dim oDate As New cjSCondition_t With {.Top = 40}
+        Dim oGrade As New cjSCondition_dj With {.Top = 80}
+        Dim oForm As Form = Host(oNum)
+        oForm.Controls.AddRange({oDate, oGrade})
+        oNum.z_New()
+        oDate.z_New()
+        oGrade.z_New()
+        Assert.Equal(DataBase.JsgxArr1(2), oNum.CjComboBox1.Items.Cast(Of String))
+        Assert.Equal(DataBase.JsgxArr1(0), oDate.CjComboBox1.Items.Cast(Of String))
+        Assert.Equal([Enum].GetNames(GetType(Enums.Wjdj)), oGrade.combWjdj2.Items.Cast(Of String))
+        For Each oPanel As UserControl In {oNum, oDate, oGrade}
+            Dim oComb As ComboBox = CObj(oPanel).CjComboBox1
+            Dim oBox As Panel = Ctl(Of Panel)(oPanel, "CjPanel1")
+            Dim nNarrow As Integer = oBox.Width
+            oComb.SelectedIndex = oComb.Items.Count - 1
+            Assert.True(oBox.Width > nNarrow + 100)
+            oComb.SelectedIndex = 0
+            Assert.Equal(nNarrow, oBox.Width)
+        Next
+        Assert.Equal({Today.ToString("yyyy-MM-dd"), ""}, oDate.z_GetValue)
     End Sub
 
     <Fact>
