@@ -22,6 +22,7 @@ Public Class claPubunit
         Dim cFile As String = shaDataConllPath & "\Pubunit.xml"
         Try
             If Not System.IO.File.Exists(cFile) Then
+                System.IO.Directory.CreateDirectory(shaDataConllPath)
                 System.IO.File.WriteAllText(cFile, "<?xml version=""1.0"" encoding=""utf-8""?><BootNode />")
             End If
             Dim XmlOper As New claXmlOper(cFile)

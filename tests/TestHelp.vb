@@ -91,15 +91,12 @@ Public Module TestHelp
     ''' </summary>
     Public Function AnswerMessages(ByVal enAnswer As DialogResult) As List(Of String)
         Dim aText As New List(Of String)
-        Watch(Sub()
-                  For Each oForm As Form In Application.OpenForms
-                      If oForm.GetType.Name.Contains("MessageBox") AndAlso InModalLoop(oForm) Then
-                          aText.Add(AllText(oForm))
-                          oForm.DialogResult = enAnswer
-                          Exit For
-                      End If
-                  Next
-              End Sub)
+        WhenShown(Of Form)(Sub(oForm)
+                               If oForm.GetType.Name.Contains("MessageBox") Then
+                                   aText.Add(AllText(oForm))
+                                   oForm.DialogResult = enAnswer
+                               End If
+                           End Sub)
         Return aText
     End Function
 
