@@ -304,7 +304,8 @@ Public Class cjFjTextView
             Me.PictureBox1.Image = Image.FromFile(cFjFile)
             Me.PictureBox1.SizeMode = PictureBoxSizeMode.AutoSize
             Dim nZoomMode As System.Windows.Forms.PictureBoxSizeMode     '缩放模式
-            If Me.PictureBox1.Size.Width <= nBoxWd AndAlso Me.PictureBox1.Size.Height <= nboxHt Then
+            ' The image's own size is what AutoSize gives; Mono does not resize a hidden box.
+            If Me.PictureBox1.Image.Width <= nBoxWd AndAlso Me.PictureBox1.Image.Height <= nboxHt Then
                 nZoomMode = PictureBoxSizeMode.Normal
             Else
                 nZoomMode = PictureBoxSizeMode.Zoom

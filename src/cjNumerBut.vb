@@ -50,7 +50,8 @@ Public Class cjNumerBut
     End Function
 
     Public Sub z_IsEnable(ByVal lEnable As Boolean) Implements claWjsxCtrl.z_IsEnable
-
+        Me.CjNumeric1.ReadOnly = Not lEnable
+        Me.CjButton1.Enabled = lEnable
     End Sub
     Private Function z_GetCtrlsValSum() As Double
         Dim c As String

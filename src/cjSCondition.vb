@@ -233,6 +233,7 @@ GT_JmpDJ:
             Me.zo_SearchI.Visible = False
             Me.zo_SearchT.Visible = False
 
+            If cJszd = "" OrElse cJszd.ToUpper = "RQSJ" Then nCd = 28
             nTmpCd = Math.Min(28, nCd)
             Me.zo_SearchC.z_Load2(nTmpCd, array_bz)
         ElseIf cJszd.ToUpper = "WJDJ" Then

@@ -523,8 +523,9 @@ Again:
     Private Shared Sub z_Release_web()
         If zo_WebBrows IsNot Nothing Then
             With zo_WebBrows
-                If .DocumentText IsNot Nothing Then
-                    ' The browser is emptied with OpenNew before the shared field is dropped.
+                If .Document IsNot Nothing Then
+                    ' The browser is emptied with OpenNew before the shared field is dropped (a
+                    ' browser without an engine, as under Mono, has no Document to empty).
                     .Document.OpenNew(True)
                 End If
             End With

@@ -50,19 +50,17 @@ Public Class forCommMess2
     End Sub
 
     Private Sub forCommMess2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
-
-        butConfirm.Text = "忽略"
-        butCancel.Text = "全部忽略"
         z_Location()
     End Sub
 
     Private Sub z_Location()
         ' Puts butRetry 1 pixel left of the bottom splitter, e.g. 402 - 75 - 1 = 326. This runs on
-        ' every resize so the button follows the splitter.
+        ' every resize, and again when shown (Mono sets the distance only when it lays the splitter
+        ' out, after Load), so the button follows the splitter.
         butRetry.Left = SpliBottom.SplitterDistance - butRetry.Width - 1
     End Sub
 
-    Private Sub forCommMess2_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.SizeChanged
+    Private Sub forCommMess2_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.SizeChanged, Me.Shown
         z_Location()
     End Sub
 

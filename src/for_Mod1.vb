@@ -10,6 +10,9 @@ Public Class for_Mod1
     End Sub
     '
     Private Sub butCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butCancel.Click
+        ' Mono raises FormClosing already when the button sets DialogResult; a close refused there
+        ' has reset it to None, and that refusal stands.
+        If Me.Modal AndAlso Me.DialogResult = Windows.Forms.DialogResult.None AndAlso butCancel.DialogResult <> Windows.Forms.DialogResult.None Then Exit Sub
         Me.Close()
     End Sub
     '

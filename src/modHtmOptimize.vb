@@ -67,7 +67,7 @@ Public Class modHtmOptimize
                     cHtmOptm &= cLabl
                 ElseIf vLabl.StartsWith("</div>", StringComparison.CurrentCultureIgnoreCase) Then
                     cHtmOptm &= "</div>"
-                ElseIf vLabl.StartsWith("<br ", StringComparison.CurrentCultureIgnoreCase) OrElse vLabl.StartsWith("<br/>", StringComparison.CurrentCultureIgnoreCase) Then
+                ElseIf vLabl.StartsWith("<br ", StringComparison.CurrentCultureIgnoreCase) OrElse vLabl.StartsWith("<br/>", StringComparison.CurrentCultureIgnoreCase) OrElse vLabl.StartsWith("<br>", StringComparison.CurrentCultureIgnoreCase) Then
                     cHtmOptm &= "<br />"
                 ElseIf vLabl.StartsWith("<img", StringComparison.CurrentCultureIgnoreCase) Then
                     cHtmOptm &= z_ExtrHtm_img(cLabl, cPath1)

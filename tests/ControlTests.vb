@@ -153,9 +153,10 @@ Public Class ControlTests
         oForm.Controls.Add(oFile)
         Dim oBox As TextBox = Ctl(Of TextBox)(oFolder, "texDirectory")
         oBox.Text = zc_Dir
-        WhenShown(Of Form)(Sub(oDialog) If oDialog.Controls.OfType(Of Button).Any(Function(o) o.Text = "Make New Folder") Then oDialog.Controls.OfType(Of Button).First(Function(o) o.Text = "OK").PerformClick())
+        Dim cChosen As String = Directory.CreateDirectory(Path.Combine(zc_Dir, "chosen")).FullName
+        ChooseFolder(cChosen)
         oFolder.butBrower.PerformClick()
-        Assert.Equal(zc_Dir, oBox.Text)
+        Assert.Equal(cChosen, oBox.Text)
         Assert.Equal(oFolder.Width, oBox.Width + oFolder.butBrower.Width + 6)
 
         Dim cFile As String = Path.Combine(zc_Dir, "new.txt")
@@ -170,7 +171,7 @@ Public Class ControlTests
         Dim cPng As String = Path.Combine(zc_Dir, "b.png")
         Dim cDoc As String = Path.Combine(zc_Dir, "c.doc")
         File.WriteAllText(cTxt, "附件正文")
-        Using oBmp As New Bitmap(40, 30)
+        Using oBmp As New Bitmap(1200, 900)
             oBmp.Save(cPng, Imaging.ImageFormat.Png)
         End Using
         File.WriteAllText(cDoc, "文档内容")
@@ -197,6 +198,7 @@ Public Class ControlTests
         oNex.PerformClick()
         Assert.True(oPict.Visible)
         Assert.NotNull(oPict.Image)
+        Assert.Equal(PictureBoxSizeMode.Zoom, oPict.SizeMode)
         oNex.PerformClick()
         Assert.False(oNex.Enabled)
         Assert.Equal("文档内容", oText.Text.Trim)
@@ -234,6 +236,11 @@ Public Class ControlTests
         oSum.CjButton1.PerformClick()
         Assert.Single(aMess)
         Assert.Equal("5", oSum.z_GetValue)
+
+        ' A host locks its fields through claWjsxCtrl.
+        CType(oSum, claWjsxCtrl).z_IsEnable(False)
+        Assert.True(oSum.CjNumeric1.ReadOnly)
+        Assert.False(oSum.CjButton1.Enabled)
     End Sub
 
     <Fact>
@@ -280,6 +287,9 @@ Public Class ControlTests
             oSearch.z_FrashSCondiRow(oRowV)
             Assert.Equal(aBefore, oRowV.Row.ItemArray)
         Next
+        ' From the text field (length 20) back to full text: the text box takes 28 again.
+        oSearch.CjComboBox1.SelectedIndex = 0
+        Assert.Equal(28, oSearch.Controls.OfType(Of cjCombTex_zf).Single.CjTextBox1.MaxLength)
     End Sub
 
     <Fact>

@@ -63,8 +63,12 @@ Public Class DialogTests
 
     <Fact>
     Public Sub CommMess2ReportsWhichButtonWasClicked()
-        Dim oThree As forCommMess2 = Shown(New forCommMess2("窗口", "标题", "正文", "备注", {"一", "二", "三"}))
+        Dim oThree As forCommMess2 = Shown(New forCommMess2("窗口", "标题", "正文", "备注", {"跳过", "覆盖", "重命名"}))
         Assert.Equal("窗口", oThree.Text)
+        Assert.Equal({"跳过", "覆盖", "重命名"}, {"butCancel", "butConfirm", "butRetry"}.Select(Function(c) Ctl(Of Button)(oThree, c).Text))
+        ' The third button stands beside the other two, inside the visible part of its panel.
+        Dim oRetry As Button = Ctl(Of Button)(oThree, "butRetry")
+        Assert.InRange(oRetry.Right, oRetry.Width, oRetry.Parent.Width)
         Click(oThree, "butRetry")
         Assert.Equal(3, oThree.zn_ButClickNum)
         Dim oOne As forCommMess2 = Shown(New forCommMess2("", "", "正文", "", {"一"}))
@@ -211,5 +215,21 @@ Public Class DialogTests
         ChooseFile(cSave)
         oFileMenu.DropDownItems("M1SaveOther").PerformClick()
         Assert.Equal("文件内容", File.ReadAllText(cSave))
+
+        ' Cancelling an edited text asks first; answering 取消 keeps the dialog open as edited.
+        Dim oModal As New forTxtEdit("原文")
+        zo_Forms.Add(oModal)
+        StopWatching()
+        Dim aMess As List(Of String) = AnswerMessages(DialogResult.Cancel)
+        Dim aAfterCancel() As Object = Nothing
+        WhenShown(Of forTxtEdit)(Sub(oForm)
+                                     oForm.TexStrEdit.AppendText("改")
+                                     oForm.butCancel.PerformClick()
+                                     aAfterCancel = {oForm.Visible, oForm.DialogResult, oForm.TexStrEdit.Text}
+                                     oForm.z_close(1)
+                                 End Sub)
+        oModal.ShowDialog()
+        Assert.Single(aMess)
+        Assert.Equal({True, DialogResult.None, "原文改"}, aAfterCancel)
     End Sub
 End Class

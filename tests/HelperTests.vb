@@ -40,13 +40,14 @@ Public Class HelperTests
         Dim cHtm As String = NewFile("word.htm", "<html><body lang=ZH-CN>" & vbCrLf & _
             "<p class=MsoNormal><b>粗</b> <b>体</b></p>" & vbCrLf & _
             "<p class=MsoNormal>&nbsp;</p>" & vbCrLf & _
+            "<p>甲<br>乙</p>" & vbCrLf & _
             "<table class=t border=1><tr><td width=""17"" valign=top><span>格</span></td></tr></table>" & vbCrLf & _
             "<p><img width=2 height=2 src=""word.files/dot.gif""><img id=p1 width=90 src=""word.files/pic.png"" alt=""图""></p>" & vbCrLf & _
             "</body></html>")
         Dim cDot As String = NewFile("word.files/dot.gif", "gif")
         Dim cPic As String = NewFile("word.files/pic.png", "png")
         Dim cOptm As String = modHtmOptimize.z_HtmOptimize(cHtm)
-        Assert.Equal("<p><b>粗 体</b></p>" & vbCrLf & vbCrLf & _
+        Assert.Equal("<p><b>粗 体</b></p>" & vbCrLf & vbCrLf & "<p>甲<br />乙</p>" & vbCrLf & _
             "<table border=1><tr><td width=""17"" valign=top>格</td></tr></table>" & vbCrLf & _
             "<p><img width=90 src=""word.files/pic.png"" ></p>", cOptm)
         Assert.False(File.Exists(cDot))

@@ -7,11 +7,7 @@ Public Class OfficeTests
     Private ReadOnly zc_Dir As String = NewDataFolder()
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        ' Each Office type on its own: ReleaseApp() also empties the hidden WebBrowser, which has no
-        ' engine under Mono once an .htm has been read.
-        For Each enType As Enums.FileType In {Enums.FileType.tpWord, Enums.FileType.tpExcel, Enums.FileType.tpPpt}
-            claExtractTex.ReleaseApp(Nothing, enType)
-        Next
+        claExtractTex.ReleaseApp()
         modGloba2.shaInsideVersion = Enums.InsideVersion.非内部版本
     End Sub
 
@@ -109,5 +105,11 @@ Public Class OfficeTests
         Assert.Null(oWord)
         Assert.Throws(Of Runtime.InteropServices.COMException)(Function() oHeld.Documents)
         Assert.NotSame(oHeld, oExtract.z_GetWordApp())
+
+        ' Releasing everything after a web page was read (its hidden browser has no engine here).
+        Dim oAgain As Object = oExtract.z_GetWordApp()
+        Assert.Equal("页", oExtract.ExtractTex(NewFile("page.htm", "<body>页</body>")))
+        claExtractTex.ReleaseApp()
+        Assert.NotSame(oAgain, oExtract.z_GetWordApp())
     End Sub
 End Class

@@ -157,4 +157,26 @@ Public Module TestHelp
                                oDialog.Controls.OfType(Of Button).First(Function(o) o.Text = "Open" OrElse o.Text = "Save").PerformClick()
                            End Sub)
     End Sub
+
+    ''' <summary>
+    ''' Answers the next folder dialog with that folder, as a user opens My Computer, then the disk
+    ''' and each folder of the path in the dialog's tree, selects the last and clicks OK.
+    ''' </summary>
+    Public Sub ChooseFolder(ByVal cDir As String)
+        Dim lDone As Boolean = False
+        WhenShown(Of Form)(Sub(oDialog)
+                               If lDone OrElse Not oDialog.Controls.OfType(Of Button).Any(Function(o) o.Text = "Make New Folder") Then Return
+                               lDone = True
+                               Dim oTree As TreeView = oDialog.Controls.OfType(Of TreeView).Single
+                               Dim oNode As TreeNode = oTree.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(o) o.Text = "My Computer")
+                               oNode.Expand()
+                               oNode = oNode.Nodes(0)
+                               For Each cPart As String In cDir.Split({"/"c}, StringSplitOptions.RemoveEmptyEntries)
+                                   oNode.Expand()
+                                   oNode = oNode.Nodes.Cast(Of TreeNode).First(Function(o) o.Text = cPart)
+                               Next
+                               oTree.SelectedNode = oNode
+                               oDialog.Controls.OfType(Of Button).First(Function(o) o.Text = "OK").PerformClick()
+                           End Sub)
+    End Sub
 End Module
