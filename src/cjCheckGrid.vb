@@ -107,8 +107,11 @@ Public Class cjCheckGrid
     Private Sub z_ColSxSet(ByVal nOldColSx As Integer, ByVal oDtGridRow As DataGridViewRow)
         '同时设置"选项"和"顺序号"
         '连续号码
-        Dim cColSx As Integer = oDtGridRow.Cells("ColSx").Value
+        ' Typed text is read as Val reads it and a negative number counts as 0; the cell then holds
+        ' that number.
+        Dim cColSx As Integer = Math.Max(0, CInt(Val(oDtGridRow.Cells("ColSx").FormattedValue)))
         Dim nRow As Integer = oDtGridRow.Cells("ColSx").RowIndex
+        If Not cColSx.Equals(oDtGridRow.Cells("ColSx").Value) Then oDtGridRow.Cells("ColSx").Value = cColSx
 
         If nOldColSx = cColSx Then
             '顺序列没有发生变化, 不处理
@@ -279,6 +282,7 @@ Public Class cjCheckGrid
     End Function
     Public Sub z_CheckClear()
         '属性选择 清空
+        zn_ColSx = -1
         For Each oRow As DataGridViewRow In DataGridView1.Rows
             ' Only checked rows are reset, which leaves unchecked rows at 0.
             If oRow.Cells("ColCheck").Value = True Then
@@ -294,6 +298,7 @@ Public Class cjCheckGrid
         End If
 
         Dim nCnt As Integer = 0
+        zn_ColSx = -1
         For nRow As Integer = 0 To aZdmc.Length - 1
             ' Only identifiers that start with WJ1_ are applied. Others are skipped and take no
             ' number.
@@ -346,6 +351,8 @@ l_Continue:
                 nOldColSx = .Cells("ColSx").Value
                 ' Column 0 is ColCheck and column 2 is ColSx.
                 If e.ColumnIndex = 0 Then
+                    ' A click on ColSx that led to no edit leaves nothing pending for this change.
+                    zn_ColSx = -1
                     '确定Checkbox状态
                     '视图值
                     DataGridView1.EndEdit()
@@ -385,7 +392,7 @@ l_Continue:
                 Dim nNewColSx As Integer
                 DataGridView1.EndEdit()
                 With DataGridView1.Rows(e.RowIndex)
-                    nNewColSx = .Cells("ColSx").Value
+                    nNewColSx = Val(.Cells("ColSx").FormattedValue)
                 End With
 
                 Call z_ColSxSet(nOldColSx, .DataGridView.Rows(.Cells("ColSx").RowIndex))

@@ -12,6 +12,11 @@ Public Class cjCombNumeric
     ''' </summary>
     Private zn_CtrlKdc As Integer = 18   '若含有下拉选择时数值域控件的宽度
 
+    ''' <summary>
+    ''' Whether the list is shown, as last set; the list's Visible reads False while the form is hidden.
+    ''' </summary>
+    Private zl_CombVisi As Boolean = False
+
 #Region "数字量:(0),(4)自定义下拉列表及键入,【0.整数】【4.数值型】"
 
     Private Sub cjCombNumeric_Load(ByVal sender As Object, _
@@ -65,11 +70,12 @@ Public Class cjCombNumeric
         If aArri Is Nothing OrElse _
            aArri.Length = 0 OrElse _
            (aArri.Length = 1 And aArri(0).ToString.Trim.Length = 0) Then
-            Me.CjComboBox1.Visible = False
+            Me.zl_CombVisi = False
         Else
             Me.CjComboBox1.Items.AddRange(aArri)
-            Me.CjComboBox1.Visible = True
+            Me.zl_CombVisi = True
         End If
+        Me.CjComboBox1.Visible = Me.zl_CombVisi
         Me.z_NumCtrlWidth()
     End Sub
     Private Sub z_NumCtrlWidth()
@@ -85,7 +91,7 @@ Public Class cjCombNumeric
         ' Nothing takes the first list item when the list shows, else an empty string, which Val
         ' turns into 0.
         If cValue Is Nothing Then
-            If Me.CjComboBox1.Visible AndAlso _
+            If Me.zl_CombVisi AndAlso _
                Me.CjComboBox1.Items.Count > 0 Then
                 cValue = CStr(Me.CjComboBox1.Items.Item(0))
             Else
@@ -109,10 +115,11 @@ Public Class cjCombNumeric
         Me.zl_Enable = lEnable
         ' A locked field, or one with no items, never shows the list.
         If Not lEnable OrElse Me.CjComboBox1.Items.Count = 0 Then
-            Me.CjComboBox1.Visible = False
+            Me.zl_CombVisi = False
         Else
-            Me.CjComboBox1.Visible = True
+            Me.zl_CombVisi = True
         End If
+        Me.CjComboBox1.Visible = Me.zl_CombVisi
         Me.z_NumCtrlWidth()
     End Sub
 #End Region

@@ -12,6 +12,10 @@ Public Class cjCombTPicker : Implements claWjsxCtrl
     ''' added first, sits on top.
     ''' </summary>
     Private zn_CtrlKdc As Int32 = 18
+    ''' <summary>
+    ''' Whether the dropdown is shown, as last set; its Visible reads False while the form is hidden.
+    ''' </summary>
+    Private zl_CombVisi As Boolean = False
     Private Sub cjCombTPicker_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Sets both widths once before any resize happens.
         cjCombTPicker_SizeChanged(New Object, New EventArgs)
@@ -45,11 +49,12 @@ Public Class cjCombTPicker : Implements claWjsxCtrl
         CjComboBox1.Items.Clear()
         ' A single blank entry counts as no presets and hides the dropdown.
         If aArri Is Nothing OrElse aArri.Length = 0 OrElse (aArri.Length = 1 And aArri(0).ToString.Trim.Length = 0) Then
-            CjComboBox1.Visible = False
+            zl_CombVisi = False
         Else
             CjComboBox1.Items.AddRange(aArri)
-            CjComboBox1.Visible = True
+            zl_CombVisi = True
         End If
+        CjComboBox1.Visible = zl_CombVisi
         z_DateCtrlWidth()
     End Sub
     Private Sub z_DateCtrlWidth()
@@ -63,7 +68,7 @@ Public Class cjCombTPicker : Implements claWjsxCtrl
         Dim dDate As Date
         ' Nothing means the first preset when the dropdown is shown, otherwise an empty string.
         If cDateStr Is Nothing Then
-            If CjComboBox1.Visible = True AndAlso CjComboBox1.Items.Count > 0 Then
+            If zl_CombVisi = True AndAlso CjComboBox1.Items.Count > 0 Then
                 cDateStr = CjComboBox1.Items(0)
             Else
                 cDateStr = ""
@@ -91,10 +96,11 @@ Public Class cjCombTPicker : Implements claWjsxCtrl
         zl_Enable = lEnable
         ' Disabling always hides the dropdown; enabling shows it only when it has items.
         If lEnable = False OrElse CjComboBox1.Items.Count = 0 Then
-            CjComboBox1.Visible = False
+            zl_CombVisi = False
         Else
-            CjComboBox1.Visible = True
+            zl_CombVisi = True
         End If
+        CjComboBox1.Visible = zl_CombVisi
         z_DateCtrlWidth()
     End Sub
     Public Sub z_ForeColor(ByVal nColor As Integer) Implements claWjsxCtrl.z_ForeColor

@@ -9,6 +9,11 @@ Public Class cjCombTex_zf
 
     Private zo_ZdTreeEdit As cjTreeItemsEdit = Nothing    '自定义下拉树菜单控件
 
+    ''' <summary>
+    ''' Whether the list is shown, as last set; the list's Visible reads False while the form is hidden.
+    ''' </summary>
+    Private zl_CombVisi As Boolean = False
+
 #Region "自定义下拉列表及键入,【0.整数】【1.文本】【2.备注】【3.日期】【8.子目录】【4.数值型】"
     Private Sub cjCombTex_zf_Load(ByVal sender As Object, _
                                   ByVal e As System.EventArgs) Handles MyBase.Load
@@ -19,10 +24,10 @@ Public Class cjCombTex_zf
                       ByVal cLabel As String, ByVal cText As String, ByVal aArri As Array)
         Me.CjCheckBox1.Checked = False
         Me.CjLabel1.Text = cLabel
-        '初始赋值
-        Me.z_Value(cText)
         '属性装载
         Me.z_Load2(nSxcd, aArri)
+        '初始赋值 (after the list, whose first entry is the default)
+        Me.z_Value(cText)
     End Sub
     '装载
     Public Sub z_Load1(ByVal nSxcd As Integer, _
@@ -39,10 +44,10 @@ Public Class cjCombTex_zf
             Me.CjCheckBox1.Checked = False
         End If
         Me.CjLabel1.Text = cLabel
-        '初始赋值
-        Me.z_Value(cText)
         '属性装载
         Me.z_Load2(nSxcd, aArri)
+        '初始赋值 (after the list, whose first entry is the default)
+        Me.z_Value(cText)
     End Sub
     '属性装载
     Public Sub z_Load2(ByVal nSxcd As Integer, ByVal aArri As Array)
@@ -121,9 +126,11 @@ Public Class cjCombTex_zf
         If aArri Is Nothing OrElse _
            aArri.Length = 0 OrElse _
            (aArri.Length = 1 And aArri(0).ToString.Trim.Length = 0) Then
+            Me.zl_CombVisi = False
             Me.CjComboBox1.Visible = False
             Me.CjTextBox1.Width = Me.CjComboBox1.Width
         Else
+            Me.zl_CombVisi = True
             Me.CjComboBox1.Visible = True
             '普通字符域小于下拉列表时的宽度
             Me.CjTextBox1.Width = Me.CjComboBox1.Width - 18
@@ -144,7 +151,7 @@ Public Class cjCombTex_zf
     Public Sub z_Value(ByVal cText As String) Implements claWjsxCtrl.z_Value
         ' Only Nothing picks the default; an empty string is kept as given.
         If cText Is Nothing Then
-            If Me.CjComboBox1.Visible AndAlso _
+            If Me.zl_CombVisi AndAlso _
                Me.CjComboBox1.Items.Count > 0 Then
                 cText = CStr(Me.CjComboBox1.Items.Item(0))
             Else
@@ -167,6 +174,7 @@ Public Class cjCombTex_zf
         Me.CjTextBox1.ReadOnly = Not lEnable
         ' Only locking changes the list; unlocking leaves its visibility as it is.
         If Not lEnable Then
+            Me.zl_CombVisi = False
             Me.CjComboBox1.Visible = False
             Me.CjTextBox1.Width = Me.CjComboBox1.Width
         End If

@@ -24,9 +24,9 @@ Public Class cjFileBrowser
         End If
 
         cPath = texFile.Text.Trim
-        If cPath.Length > 0 Then
+        If cPath.Length > 0 AndAlso cPath.IndexOfAny(Path.GetInvalidPathChars) < 0 Then
             cDir = Path.GetDirectoryName(cPath)
-            ' The typed path seeds the dialog only if its folder exists.
+            ' The typed path seeds the dialog only if it is a legal path and its folder exists.
             If Directory.Exists(cDir) Then
                 dia.FileName = cPath
                 dia.InitialDirectory = cDir

@@ -66,7 +66,7 @@ Public Class cjSCondition
 
         If cJszd = "" Then z_CheckValFromJsgx(nJsgx)
 
-        If cJszd = "" OrElse cJszd.StartsWith("WJ1_C", StringComparison.CurrentCultureIgnoreCase) Then
+        If cJszd = "" OrElse cJszd.StartsWith("WJ1_C", StringComparison.CurrentCultureIgnoreCase) OrElse cJszd.ToUpper = "RQSJ" Then
             ' nCd is never set in this method, so the text panel receives length 0 here.
             nTmpCd = Math.Min(28, nCd)
             zo_SearchC.z_Load1(nTmpCd, "检索", cZdnr1, array_bz, cZdnr2)
@@ -341,7 +341,7 @@ GT_JmpDJ:
 
     '--从条件属性值设定检索方式复选类
     Private Sub z_CheckValFromJsgx(ByVal nJsgx As Integer)
-        ' Only 0, 1, 2, 10, 11 and 12 are decoded. Any other value, including 3 and 13, leaves the
+        ' 0 to 3 and 10 to 13 are decoded as z_JsgxFromCheck encodes them. Any other value leaves the
         ' boxes as they are.
         If nJsgx = 0 Then
             Me.cheIncluZd.Checked = True : Me.cheIncluBz.Checked = True : Me.cheIncluFj.Checked = True
@@ -349,12 +349,16 @@ GT_JmpDJ:
             Me.cheIncluZd.Checked = True : Me.cheIncluBz.Checked = True : Me.cheIncluFj.Checked = False
         ElseIf nJsgx = 2 Then
             Me.cheIncluZd.Checked = True : Me.cheIncluBz.Checked = False : Me.cheIncluFj.Checked = True
+        ElseIf nJsgx = 3 Then
+            Me.cheIncluZd.Checked = True : Me.cheIncluBz.Checked = False : Me.cheIncluFj.Checked = False
         ElseIf nJsgx = 10 Then
             Me.cheIncluZd.Checked = False : Me.cheIncluBz.Checked = True : Me.cheIncluFj.Checked = True
         ElseIf nJsgx = 11 Then
             Me.cheIncluZd.Checked = False : Me.cheIncluBz.Checked = True : Me.cheIncluFj.Checked = False
         ElseIf nJsgx = 12 Then
             Me.cheIncluZd.Checked = False : Me.cheIncluBz.Checked = False : Me.cheIncluFj.Checked = True
+        ElseIf nJsgx = 13 Then
+            Me.cheIncluZd.Checked = False : Me.cheIncluBz.Checked = False : Me.cheIncluFj.Checked = False
         End If
     End Sub
 

@@ -388,11 +388,10 @@ Again:
 
             '//【4】保存RTF文件
             Try
-                ' A failed SaveAs is caught here and the method still returns "", so an empty
-                ' result does not prove the RTF exists.
+                ' A failed SaveAs is reported after the document is closed.
                 oWordDoc.SaveAs(cRtfFile, 6)
             Catch ex As Exception
-                '暂不处理，未遇见这中情况
+                z_WordToRtf = "claExtractTex.z_WordToRtf" & vbCrLf & "" & ex.Message
             End Try
 
             '//【5】关闭WORD显示
@@ -404,7 +403,7 @@ Again:
              "" & ex.Message
             Exit Function
         End Try
-        Return ""
+        Return If(z_WordToRtf, "")
     End Function
 
     '要点如下：
@@ -465,11 +464,13 @@ Again:
             Try
                 Dim oWebBrowser As WebBrowser = z_GetWebBrows()
                 oWebBrowser.Document.OpenNew(True)
-                ' Only one DoEvents pass is given before the body text is read. On any failure the
-                ' trimmed input is returned unchanged.
+                ' The body text is read once the page has loaded. On any failure the trimmed input is
+                ' returned unchanged.
                 oWebBrowser.DocumentText = cHtml
 
-                Application.DoEvents()
+                Do
+                    Application.DoEvents()
+                Loop Until oWebBrowser.ReadyState = WebBrowserReadyState.Complete
                 cTex = oWebBrowser.Document.Body.InnerText.Trim
 
             Catch ex As Exception
@@ -528,6 +529,7 @@ Again:
                     ' browser without an engine, as under Mono, has no Document to empty).
                     .Document.OpenNew(True)
                 End If
+                .Dispose()
             End With
             zo_WebBrows = Nothing
         End If
@@ -605,7 +607,9 @@ Again:
             Dim fs As New System.IO.FileStream(cHtmFile, System.IO.FileMode.Open)
             ' On any failure the file is parsed with the string-based z_GetHtmText_3 instead.
             oWebBrowser.DocumentStream = fs
-            Application.DoEvents()
+            Do
+                Application.DoEvents()
+            Loop Until oWebBrowser.ReadyState = WebBrowserReadyState.Complete
             fs.Close()
 
             cTex = oWebBrowser.Document.Body.InnerText.Trim
@@ -1280,9 +1284,9 @@ Again:
             oWordDoc.Application.Selection.WholeStory()
             bMark = False
 
-            ' Over the whole story, Font.Bold is nonzero both when all text is bold and when bold
-            ' is mixed. Any bold text therefore leads to the whole document being set to not bold.
-            If oWordDoc.Application.Selection.Font.Bold Then
+            ' Over the whole story, Font.Bold is True (-1) only when all text is bold; mixed bold
+            ' gives wdUndefined and leaves the document as it is.
+            If oWordDoc.Application.Selection.Font.Bold = True Then
                 oWordDoc.Application.Selection.Font.Bold = False
                 oWordDoc.Application.Selection.Start = 0
                 oWordDoc.Application.Selection.End = 0

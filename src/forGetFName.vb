@@ -50,8 +50,12 @@ Public Class forGetFName
             cPath = Me.texTarget.Text.Trim()
             cFName = ""
         Else
-            cPath = Path.GetDirectoryName(Me.texTarget.Text.Trim())
-            cFName = Path.GetFileName(Me.texTarget.Text.Trim())
+            Try
+                cPath = Path.GetDirectoryName(Me.texTarget.Text.Trim())
+                cFName = Path.GetFileName(Me.texTarget.Text.Trim())
+            Catch ex As ArgumentException
+                ' An empty or illegal path: the dialog opens at its own default.
+            End Try
         End If
         Dim dlgFolder As New FolderBrowserDialog
         If Directory.Exists(cPath) Then

@@ -87,7 +87,7 @@ Public Class modHtmOptimize
                     cHtmOptm &= cLabl
                 ElseIf vLabl.StartsWith("</td>", StringComparison.CurrentCultureIgnoreCase) Then
                     cHtmOptm &= "</td>"
-                ElseIf vLabl.StartsWith("<b>", StringComparison.CurrentCultureIgnoreCase) Then
+                ElseIf vLabl.StartsWith("<b ", StringComparison.CurrentCultureIgnoreCase) OrElse vLabl.StartsWith("<b>", StringComparison.CurrentCultureIgnoreCase) Then
                     cHtmOptm &= "<b>"
                 ElseIf vLabl.StartsWith("</b>", StringComparison.CurrentCultureIgnoreCase) Then
                     cHtmOptm &= "</b>"

@@ -35,6 +35,7 @@ Public Class modMsgBox
         Dim foMsgBox As New forMsgBox(cTsxx1, lCheck2Enab)
         foMsgBox.ShowDialog()
         z_SaveTsSet(nTsbh, foMsgBox.checTsSet1.Checked, foMsgBox.checTsSet2.Checked)
+        foMsgBox.Dispose()
     End Sub
     Protected Shared Sub z_SaveTsSet(ByVal nTsbh As Integer, _
                                      ByVal lChecked1 As Boolean, ByVal lChecked2 As Boolean)

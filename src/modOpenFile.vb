@@ -32,6 +32,7 @@ Public Class modOpenFile
             Catch ex As Exception
                 OpenFileID = 1
             End Try
+            oProcess1.Dispose()
 
         Catch ex2 As Exception
             Dim cTitle As String = "打开文件有误！" & vbCrLf & PFile & vbCrLf & vbCrLf & ex2.Message

@@ -631,12 +631,13 @@ Public Class modRepeatCheck
         Return cRet
     End Function
     ''' <summary>
-    ''' A new longest piece pushes the previous longest into the second place. A shorter piece can
-    ''' only displace the second or third place.
+    ''' A new longest piece pushes the previous longest into the second place and the second into the
+    ''' third. A shorter piece can only displace the second or third place.
     ''' </summary>
     Private Shared Sub z_PutMaxStri(ByRef cStr_max1 As String, ByRef cStr_max2 As String, ByRef cStr_max3 As String, ByRef arrStri As String())
         For i = 0 To arrStri.Length - 1
             If cStr_max1.Length < arrStri(i).Length Then
+                cStr_max3 = cStr_max2
                 cStr_max2 = cStr_max1
                 cStr_max1 = arrStri(i)
             ElseIf cStr_max2.Length < arrStri(i).Length Then

@@ -13,7 +13,7 @@ Public Class modXmlFile
                 System.IO.File.Delete(cXmlFile)
             Else
                 Dim sPath = System.IO.Path.GetDirectoryName(cXmlFile)
-                If Not System.IO.Directory.Exists(sPath) Then
+                If sPath <> "" AndAlso Not System.IO.Directory.Exists(sPath) Then
                     System.IO.Directory.CreateDirectory(sPath)
                 End If
             End If

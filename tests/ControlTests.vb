@@ -23,6 +23,15 @@ Public Class ControlTests
     End Function
 
     ''' <summary>
+    ''' A form that holds a control and is not shown yet, as while a host's form is being built.
+    ''' </summary>
+    Private Sub NotShownHost(ByVal oCtrl As Control)
+        Dim oForm As New Form
+        oForm.Controls.Add(oCtrl)
+        zo_Forms.Add(oForm)
+    End Sub
+
+    ''' <summary>
     ''' A click on a row's check box: the cell becomes current and its edit value flips.
     ''' </summary>
     Private Shared Sub Tick(ByVal oGrid As DataGridView, ByVal nRow As Integer)
@@ -54,6 +63,18 @@ Public Class ControlTests
         oCheck.z_CheckSet({"WJ1_I01", "XX_01", "WJ1_C01"})
         Assert.Equal({"金额", "标题"}, oCheck.z_CheckedSxmc)
         Assert.False(oCheck.z_CheckedCompare({"WJ1_C01", "WJ1_I01"}))
+
+        ' A click on 金额's number without an edit, then 日期 ticked: it comes last, the others keep theirs.
+        Raise(oGrid, "OnCellContentClick", New DataGridViewCellEventArgs(2, 1))
+        Tick(oGrid, 2)
+        Assert.Equal({"WJ1_I01", "WJ1_C01", "WJ1_T01"}, oCheck.z_CheckedZdmc)
+        ' Letters or a negative number typed as a number take the row out, as 0 does.
+        Raise(oGrid, "OnCellContentClick", New DataGridViewCellEventArgs(2, 1))
+        oGrid.Rows(1).Cells("ColSx").Value = "abc"
+        Raise(oGrid, "OnCellContentClick", New DataGridViewCellEventArgs(2, 0))
+        oGrid.Rows(0).Cells("ColSx").Value = "-1"
+        Assert.Equal({"WJ1_T01"}, oCheck.z_CheckedZdmc)
+        Assert.Equal({0, 0, 1}, oGrid.Rows.Cast(Of DataGridViewRow).Select(Function(o) CInt(o.Cells("ColSx").Value)))
     End Sub
 
     <Fact>
@@ -100,6 +121,12 @@ Public Class ControlTests
         oNum.z_IsEnable(False)
         Assert.False(oComb.Visible)
         Assert.True(oNum.CjNumeric1.ReadOnly)
+
+        ' Loaded on a form that is not shown yet, as a host's constructor does.
+        Dim oLater As New cjCombNumer_sz
+        NotShownHost(oLater)
+        oLater.z_Load(2, "金额", Nothing, {"1.5", "2.25"})
+        Assert.Equal("1.5", oLater.z_GetValue)
     End Sub
 
     <Fact>
@@ -115,6 +142,13 @@ Public Class ControlTests
         Assert.Equal("2020-01-02", oDate.z_GetValue)
         oDate.z_FormatSet(0)
         Assert.Equal("2020-01-02 00:00:00", oDate.z_GetValue)
+
+        ' No date given, on a form that is not shown yet: the first preset.
+        Dim oLater As New cjCombTPick_rq
+        NotShownHost(oLater)
+        oLater.z_FormatSet(1)
+        oLater.z_Load("日期", Nothing, {"2020-01-02"})
+        Assert.Equal("2020-01-02", oLater.z_GetValue)
     End Sub
 
     <Fact>
@@ -125,6 +159,10 @@ Public Class ControlTests
         Assert.Equal("丙", oTex.z_GetValue)
         oTex.CjComboBox1.SelectedIndex = 1
         Assert.Equal("乙", oTex.z_GetValue)
+
+        ' No text given: the first entry of the list just loaded.
+        oTex.z_Load(10, "分类", Nothing, {"丙", "丁"})
+        Assert.Equal("丙", oTex.z_GetValue)
 
         oTex.z_Load(20, "分类", "", {"<ZdTreeEdit>", "A", "  B", "C"})
         WhenShown(Of forTreeMult)(Sub(oTree)
@@ -144,6 +182,12 @@ Public Class ControlTests
         oTex.z_Value("abcdefg")
         Assert.Single(aMess)
         Assert.Equal("abcde", oTex.z_GetValue)
+
+        ' Through z_Load1 on a form that is not shown yet.
+        Dim oLater As New cjCombTex_zf
+        NotShownHost(oLater)
+        oLater.z_Load1(10, "分类", Nothing, {"戊", "己"}, "")
+        Assert.Equal("戊", oLater.z_GetValue)
     End Sub
     <Fact>
     Public Sub FileAndFolderBrowsersFillTheirBoxFromTheDialog()
@@ -272,6 +316,8 @@ Public Class ControlTests
         oCondi.Columns.Add("jsnr1", GetType(String))
         oCondi.Columns.Add("jsnr2", GetType(String))
         oCondi.Rows.Add("", 11, "全文", "False")
+        oCondi.Rows.Add("", 3, "字段", "False")
+        oCondi.Rows.Add("RQSJ", 0, "2024-05", "True")
         oCondi.Rows.Add("WJDJ", 6, "内部", "机密")
         oCondi.Rows.Add("WJ1_I01", 6, "3", "8")
         oCondi.Rows.Add("WJ1_T01", 5, "2024-01-02", "2024-03-04")
@@ -279,10 +325,12 @@ Public Class ControlTests
         Dim oSearch As New cjSCondition
         Host(oSearch)
         oSearch.z_New(0)
+        Dim oFields As DataView = FieldView()
+        oFields.Table.Rows.Add("录入时间", "RQSJ", 0, "")
         For Each oRowV As DataRowView In oCondi.DefaultView
             Dim aBefore() As Object = oRowV.Row.ItemArray
             oSearch.z_LoadVal(oRowV, Nothing, 1, "002", "")
-            oSearch.z_FrashWjSx(FieldView, "002", 4, 1, 1, "")
+            oSearch.z_FrashWjSx(oFields, "002", 4, 1, 1, "")
             oRowV.Row.ItemArray = {Nothing, -1, Nothing, Nothing}
             oSearch.z_FrashSCondiRow(oRowV)
             Assert.Equal(aBefore, oRowV.Row.ItemArray)

@@ -114,6 +114,12 @@ Public Class DialogTests
         oOne.texTarget.Text = zc_Dir & "\OutPut\a.xls"
         Click(oOne, "butConfirm")
         Assert.Equal(DialogResult.OK, oOne.DialogResult)
+        ' An emptied box: the folder dialog still opens and its folder is taken.
+        Dim oEmpty As forGetFName = Shown(New forGetFName({"a.xls"}, "导出"))
+        oEmpty.texTarget.Text = ""
+        ChooseFolder(zc_Dir)
+        Click(oEmpty, "butBrowser")
+        Assert.Equal(zc_Dir & "\", oEmpty.texTarget.Text)
 
         Dim oMany As forGetFName = Shown(New forGetFName({"a.xls", "b.xls"}, "导出"))
         Assert.Equal(zc_Dir & "\OutPut", oMany.texTarget.Text)

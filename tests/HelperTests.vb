@@ -114,6 +114,16 @@ Public Class HelperTests
         Assert.Equal(oTable.Rows(0).ItemArray, oBack.Rows(0).ItemArray)
         Assert.Equal(DataRowState.Unchanged, oBack.Rows(0).RowState)
         Assert.Null(modXmlFile.XmlToTable(NewFile("bad.xml", "<root/>")))
+
+        ' A bare file name: a new file in the current folder.
+        Dim cCurrent As String = Environment.CurrentDirectory
+        Environment.CurrentDirectory = zc_Dir
+        Try
+            Assert.True(modXmlFile.TableToXml(oTable, "bare.xml"))
+        Finally
+            Environment.CurrentDirectory = cCurrent
+        End Try
+        Assert.True(File.Exists(Path.Combine(zc_Dir, "bare.xml")))
     End Sub
 
     <Fact>

@@ -86,7 +86,13 @@ Public Class OfficeTests
     <Fact>
     Public Sub ChecWordBoldUnboldsTheDocumentAndItsPreview()
         Dim oExtract As New claExtractTex
-        Dim cDoc As String = NewFile("bold.doc", "{\rtf1\ansi{\fonttbl{\f0 Arial;}}\f0 {\b Title}\par body\par}")
+        ' A bold title over plain text stays as it is.
+        Dim cMixed As String = NewFile("title.doc", "{\rtf1\ansi{\fonttbl{\f0 Arial;}}\f0 {\b Title}\par body\par}")
+        Assert.Contains("<p><b>Title</b></p>", File.ReadAllText(oExtract.z_GetPrevFile(cMixed)))
+        Assert.Equal("", oExtract.z_ChecWordBold(cMixed))
+        Assert.Contains("\b ", File.ReadAllText(cMixed))
+
+        Dim cDoc As String = NewFile("bold.doc", "{\rtf1\ansi{\fonttbl{\f0 Arial;}}\f0 {\b Title\par body}\par}")
         Dim cHtm As String = oExtract.z_GetPrevFile(cDoc)
         Assert.Contains("<p><b>Title</b></p>", File.ReadAllText(cHtm))
         Assert.Equal("Cj-Changed", oExtract.z_ChecWordBold(cDoc))
