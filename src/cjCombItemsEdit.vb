@@ -17,7 +17,7 @@ Public Class cjCombItemsEdit
         zc_Ignore = cIgnore
     End Sub
 
-    Private Sub cjZdCombEdit_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub cjCombItemsEdit_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     End Sub
     ''' <summary>

@@ -15,7 +15,7 @@ Public Class cjTreeItemsEdit
 
     End Sub
 
-    Private Sub forFlEdit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub cjTreeItemsEdit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     End Sub
     ''' <summary>
@@ -101,7 +101,7 @@ Public Class cjTreeItemsEdit
         Me.TreeView1.SelectedNode.Remove()
     End Sub
 
-    Private Sub forFlEdit2_SizeChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.SizeChanged
+    Private Sub cjTreeItemsEdit_SizeChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.SizeChanged
         Me.panButs.Left = Int(Me.Width / 2) - Int(Me.panButs.Width / 2)
     End Sub
     Public Sub z_InitTree(ByVal cStri As String)

@@ -31,7 +31,7 @@ Public Class forGetFName
         End If
     End Sub
 
-    Private Sub forLjwjManager_1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub forGetFName_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
     End Sub
     ''' <summary>
