@@ -389,11 +389,7 @@ l_Continue:
                 Dim nOldColSx As Integer
                 nOldColSx = zn_ColSx
                 zn_ColSx = -1
-                Dim nNewColSx As Integer
                 DataGridView1.EndEdit()
-                With DataGridView1.Rows(e.RowIndex)
-                    nNewColSx = Val(.Cells("ColSx").FormattedValue)
-                End With
 
                 Call z_ColSxSet(nOldColSx, .DataGridView.Rows(.Cells("ColSx").RowIndex))
             End With

@@ -267,7 +267,6 @@ Public Class cjFjTextView
                 Me.RichTextBox1.LoadFile(cFjFile)
             End If
         Catch ex As Exception
-            Dim nTest As Integer = 0
         End Try
 
     End Sub

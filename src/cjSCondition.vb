@@ -186,7 +186,6 @@ Public Class cjSCondition
     '局部：范围改变时
     Private Sub z_SearchSet(ByVal oWj1bView As DataView, ByVal nSxComboIndex As Integer)
         Dim array_bz() As String = Nothing
-        Dim cSxmc As String
         Dim oWj1bRowS() As DataRow
         Dim oWj1bRow As DataRow
         Dim nCd As Integer = 0

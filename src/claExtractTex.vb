@@ -498,7 +498,6 @@ Again:
                     oSourceApp.QUIT()
                 End If
             Catch ex As Exception
-                Dim Text As String = ex.Message
             End Try
 
             ' The shared field is cleared by type, not by identity: releasing any object as tpWord
@@ -591,7 +590,6 @@ Again:
             ' input ends in the catch and returns "".
             cTex = cStri.Replace(Chr(7), "·")
         Catch ex As Exception
-            Dim cText As String = ex.Message
         End Try
         Return cTex '返回
 
@@ -814,7 +812,7 @@ Again:
                 oPptApp.WindowState = 2
             End If
 
-            Dim nPages, nPagesStyle, NShapes, nLop, nLop_Shape As Integer
+            Dim nPagesStyle, NShapes, nLop, nLop_Shape As Integer
             nPagesStyle = oPptPresentation.Slides.count
 
             Dim Ctextrbx As String
@@ -1117,7 +1115,6 @@ Again:
         End If
 
         Dim oWordDoc As Object = Nothing
-        Dim cSId As String
 
         '//【3】调入数据
         Dim strFailDetails As String = ""
@@ -1142,7 +1139,6 @@ Again:
     Private Shared Function z_WordAppToHtm(ByRef oActiveDocument As Object, ByVal cHtmFile As String, _
     ByVal IsSave As Boolean) As String
 
-        Dim strFailDetails As String
         Dim bResult As Boolean
         Try
             '//【2】创建所需目录
@@ -1247,8 +1243,6 @@ Again:
     Public Function z_ChecWordBold(ByVal cFjFile As String) As String
         Dim oWordApp As Object
         Dim oWordDoc As Object
-        Dim strFailDetails As String
-        Dim bResult As Boolean
         Dim strAddResult As String = ""
         Dim cHtmFileWeb As String
         Dim cHtm As String

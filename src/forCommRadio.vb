@@ -24,7 +24,6 @@ Public Class forCommRadio
         Dim nNumOpt As Integer = aArr.Length
 
         '以下几行在程序运行前就定为常量   
-        Dim nWid As Integer
         Dim nLeft As Integer = 6
         Dim nTop As Integer = 6
         Dim nHei As Integer = 22

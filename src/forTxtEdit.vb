@@ -67,7 +67,6 @@ Public Class forTxtEdit
             ' nothing.
             If cVal Is Nothing Then cVal = ""
             Dim DialogResult2 As New DialogResult
-            DialogResult2 = DialogResult.Yes
             DialogResult2 = MessageBox.Show("是否替换当前编辑内容？" & vbNewLine & vbNewLine & _
                 "按『是』键时替换； 按『否』键在后面添加。", "提示", _
                 MessageBoxButtons.YesNo, MessageBoxIcon.Question)

@@ -39,9 +39,7 @@ Public Module modGloba2
     ''' Returns shaDefaultPath unchanged.
     ''' </summary>
     Public Function InstallPath() As String
-        Dim strPath As String
-        strPath = shaDefaultPath
-        Return strPath
+        Return shaDefaultPath
     End Function
     ''' <summary>
     ''' Removes in place, through ByRef, every entry of shaCharArr1 (nFlag = 0) or shaCharArr2 (any

@@ -210,7 +210,7 @@ Public Class modRepeatCheck
         Dim aKeys As String() = z_GetDocKeys_arr(cText)
         If aKeys Is Nothing OrElse aKeys.Length <= 0 Then Return Nothing
         Dim cSQL = ""
-        Dim cSelesql = "SELECT RQSJ_1C" & " FROM ", cWhere3 As String
+        Dim cSelesql = "SELECT RQSJ_1C" & " FROM "
         Dim cWherepx1 = " WHERE (WJMC_1C='题.doc') AND (WBNR_1C LIKE '%"
         Dim cWherepx2 = "%' Escape '$' )"
         Dim cTbName = "Wj1_" & cBmc & "c"
