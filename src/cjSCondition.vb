@@ -249,8 +249,6 @@ GT_JmpDJ:
             Me.zo_SearchT.Visible = False
 
             Me.zo_SearchI.z_Load2(nCd, array_bz)
-
-            Me.zo_SearchI.z_Load2(nCd, array_bz)
         ElseIf cJszd.StartsWith("WJ1_T", StringComparison.CurrentCultureIgnoreCase) Then
             Me.zo_SearchC.Visible = False
             Me.zo_SearchDJ.Visible = False

@@ -20,7 +20,7 @@ Public Class cjSCondition_dj
         combWjdj1.Items.AddRange(aWjdjAll)
         combWjdj2.Items.AddRange(aWjdjAll)
         combWjdj1.SelectedIndex = 0
-        combWjdj1.SelectedIndex = 0
+        combWjdj2.SelectedIndex = 0
         z_WjdjSet(aWjdjAll.Length - 1, 1)
     End Sub
     ''' <summary>
