@@ -109,21 +109,21 @@ Public Class cjCheckGrid
         '连续号码
         ' Typed text is read as Val reads it and a negative number counts as 0; the cell then holds
         ' that number.
-        Dim cColSx As Integer = Math.Max(0, CInt(Val(oDtGridRow.Cells("ColSx").FormattedValue)))
+        Dim nColSx As Integer = Math.Max(0, CInt(Val(oDtGridRow.Cells("ColSx").FormattedValue)))
         Dim nRow As Integer = oDtGridRow.Cells("ColSx").RowIndex
-        If Not cColSx.Equals(oDtGridRow.Cells("ColSx").Value) Then oDtGridRow.Cells("ColSx").Value = cColSx
+        If Not nColSx.Equals(oDtGridRow.Cells("ColSx").Value) Then oDtGridRow.Cells("ColSx").Value = nColSx
 
-        If nOldColSx = cColSx Then
+        If nOldColSx = nColSx Then
             '顺序列没有发生变化, 不处理
             Exit Sub
         End If
 
         ' A number set to or from 0 also changes the checkbox, so checked state and a nonzero
         ' number stay in step.
-        If cColSx = 0 Or nOldColSx = 0 Then
+        If nColSx = 0 Or nOldColSx = 0 Then
             '*** 存在取消/选定顺序的情况 , 需要同时选定项目
             Dim oCheckBoxState As Boolean
-            If cColSx = 0 Then
+            If nColSx = 0 Then
                 oCheckBoxState = False
             Else
                 oCheckBoxState = True
@@ -134,22 +134,22 @@ Public Class cjCheckGrid
             End If
         End If
 
-        If cColSx > 0 Then
+        If nColSx > 0 Then
             '排序号 = 0 时候对顺序号码不作限制. 当 不为零是, 顺序号码不能大于显示条项; 否则,调整.
             Dim nRowNo As Integer
             ' The count includes this row, so a typed number above it is lowered. Example: 3
             ' checked and 7 typed gives 3.
             nRowNo = z_CheckedCount()
-            If cColSx > nRowNo Then
+            If nColSx > nRowNo Then
                 oDtGridRow.Cells("ColSx").Value = nRowNo
                 oDtGridRow.DataGridView.EndEdit()
-                cColSx = nRowNo
+                nColSx = nRowNo
             End If
         End If
 
         Dim oRow As DataGridViewRow
 
-        If cColSx = 0 Then
+        If nColSx = 0 Then
             '*** 原先有排序号,现在取消排序号的情况
             '*** 需要对大于原序号的排序号 -1
             For Each oRow In DataGridView1.Rows
@@ -166,17 +166,17 @@ Public Class cjCheckGrid
             '*** 需要对大于现序号的排序号 +1
             For Each oRow In DataGridView1.Rows
                 ' The edited row is excluded because it already holds the new number.
-                If oRow.Cells("ColSx").RowIndex <> nRow AndAlso oRow.Cells("ColSx").Value >= cColSx Then
+                If oRow.Cells("ColSx").RowIndex <> nRow AndAlso oRow.Cells("ColSx").Value >= nColSx Then
                     With oRow.Cells("ColSx")
                         .Value = .Value + 1
                     End With
                 End If
             Next
-        ElseIf nOldColSx > cColSx Then
+        ElseIf nOldColSx > nColSx Then
             '*** 原有排序号 > 现排序号
             '*** 需要对 >=现有排序号 并且 < 原排序号 的原排序号加1
             For Each oRow In DataGridView1.Rows
-                If oRow.Cells("ColSx").RowIndex <> nRow AndAlso oRow.Cells("ColSx").Value >= cColSx AndAlso oRow.Cells("ColSx").Value < nOldColSx Then
+                If oRow.Cells("ColSx").RowIndex <> nRow AndAlso oRow.Cells("ColSx").Value >= nColSx AndAlso oRow.Cells("ColSx").Value < nOldColSx Then
                     With oRow.Cells("ColSx")
                         .Value = .Value + 1
                     End With
@@ -186,7 +186,7 @@ Public Class cjCheckGrid
             '*** 现有排序号 > 原排序号
             '*** 需要对 > 原序号 并且 <= 现有排序号 的原序号-1
             For Each oRow In DataGridView1.Rows
-                If oRow.Cells("ColSx").RowIndex <> nRow AndAlso oRow.Cells("ColSx").Value > nOldColSx AndAlso oRow.Cells("ColSx").Value <= cColSx Then
+                If oRow.Cells("ColSx").RowIndex <> nRow AndAlso oRow.Cells("ColSx").Value > nOldColSx AndAlso oRow.Cells("ColSx").Value <= nColSx Then
                     With oRow.Cells("ColSx")
                         .Value = .Value - 1
                     End With
@@ -302,7 +302,7 @@ Public Class cjCheckGrid
         For nRow As Integer = 0 To aZdmc.Length - 1
             ' Only identifiers that start with WJ1_ are applied. Others are skipped and take no
             ' number.
-            If 0 = aZdmc(nRow).StartsWith("WJ1_", StringComparison.CurrentCultureIgnoreCase) Then
+            If Not aZdmc(nRow).StartsWith("WJ1_", StringComparison.CurrentCultureIgnoreCase) Then
                 Continue For
             End If
             For Each oRow As DataGridViewRow In DataGridView1.Rows
