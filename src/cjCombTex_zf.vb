@@ -136,12 +136,12 @@ Public Class cjCombTex_zf
             Me.CjTextBox1.Width = Me.CjComboBox1.Width - 18
             ' A first element of "<ZdTreeEdit>" switches to tree mode; the whole array, marker
             ' included, must then be a String array for the cast below.
-            If aArri(0) <> "<ZdTreeEdit>" Then
+            If aArri(0) <> conZdTreeEdit Then
                 Me.CjComboBox1.Items.AddRange(aArri)
             Else
                 Me.zo_ZdTreeEdit = New cjTreeItemsEdit
                 Me.zo_ZdTreeEdit.Dock = DockStyle.Fill
-                Me.zo_ZdTreeEdit.z_New("<ZdTreeEdit>", 0)
+                Me.zo_ZdTreeEdit.z_New(conZdTreeEdit, 0)
                 '<+>前导符串分隔，一棵树接在后面;<->树内层次关系
                 Me.zo_ZdTreeEdit.z_InitTree(CType(aArri, String()))
             End If

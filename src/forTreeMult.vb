@@ -34,7 +34,7 @@ Public Class forTreeMult
         ' The caller supplies the tree editor, which is hosted in the left panel before z_New
         ' loads it.
         SpliForm.Panel1.Controls.Add(Me.zo_ZdTreeEdit)
-        Me.zo_ZdTreeEdit.z_New("<ZdTreeEdit>", 1)
+        Me.zo_ZdTreeEdit.z_New(conZdTreeEdit, 1)
     End Sub
 
 #End Region
