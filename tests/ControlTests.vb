@@ -1,5 +1,5 @@
 ''' <summary>
-''' The controls a host puts on its forms (jobs 1 to 12), worked through their own members and the
+''' The controls a host puts on its forms, worked through their own members and the
 ''' events a user raises.
 ''' </summary>
 Public Class ControlTests

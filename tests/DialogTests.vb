@@ -1,5 +1,5 @@
 ''' <summary>
-''' The dialogs (jobs 13 to 23), shown modeless or worked while modal, as a user works them.
+''' The dialogs, shown modeless or worked while modal, as a user works them.
 ''' </summary>
 Public Class DialogTests
     Implements IDisposable

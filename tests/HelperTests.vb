@@ -1,5 +1,5 @@
 ''' <summary>
-''' The helpers that need no Office (jobs 24 to 31), called as a host calls them.
+''' The helpers that need no Office, called as a host calls them.
 ''' </summary>
 Public Class HelperTests
     Private ReadOnly zc_Dir As String = NewDataFolder()

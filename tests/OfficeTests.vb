@@ -1,5 +1,5 @@
 ''' <summary>
-''' claExtractTex's Office jobs, run against the Office stand-in in stubs/Office.
+''' claExtractTex's Office work, run against the Office stand-in in stubs/Office.
 ''' </summary>
 Public Class OfficeTests
     Implements IDisposable
