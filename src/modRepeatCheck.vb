@@ -24,8 +24,6 @@ Public Class modRepeatCheck
             Dim cLine_m = oStrReader_page_html.ReadLine
             If cLine_m Is Nothing Then Exit Do
             cLine = cLine_m.Trim
-            If cBack = "" Then
-            End If
             If cLine.Length >= nLen_stri Then
                 Dim nStrLenXs As Single = z_GetStrLenXs(cLine)
                 aStri = z_CutStri_end(cLine, nLen_max * nStrLenXs, nLen_stri, 0)
@@ -616,7 +614,7 @@ Public Class modRepeatCheck
     ''' </summary>
     Public Shared Function z_IsKeyArr(ByVal aKeys As String(), ByVal nMin_lj As Integer) As Boolean
         If aKeys Is Nothing OrElse aKeys.Length <= 0 Then Return False
-        Dim cRet As Boolean = True
+        Dim lRet As Boolean = True
         Dim cStri As String
         Dim nTotalLen As Integer = 0
         For i = 0 To aKeys.Length - 1
@@ -626,9 +624,9 @@ Public Class modRepeatCheck
             End If
         Next
         If nTotalLen < nMin_lj Then
-            cRet = False
+            lRet = False
         End If
-        Return cRet
+        Return lRet
     End Function
     ''' <summary>
     ''' A new longest piece pushes the previous longest into the second place and the second into the
